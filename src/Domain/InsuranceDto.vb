@@ -1,0 +1,4 @@
+Namespace Cylaza.Mediware.CAS.Domain
+    Public Class InsuranceDto
+    End Class
+End Namespace
