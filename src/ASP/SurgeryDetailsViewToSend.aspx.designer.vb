@@ -5,6 +5,7 @@ Namespace ASP
 <System.Runtime.CompilerServices.CompilerGlobalScope()>
 Public Class insurance_surgerydetailsviewtosend_aspx
     Inherits Global.NS_DischargeRequest
+    Implements Global.System.Web.SessionState.IRequiresSessionState
 
     '''<summary>
     '''hidSelectedDate control.
@@ -13,7 +14,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hidSelectedDate As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''ScriptManager1 control.
@@ -22,7 +22,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents ScriptManager1 As Global.System.Web.UI.ScriptManager
 
     '''<summary>
     '''UpdateProgess1 control.
@@ -31,7 +30,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents UpdateProgess1 As Global.System.Web.UI.UpdateProgress
 
     '''<summary>
     '''divLbl_pId control.
@@ -40,7 +38,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_pId As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_PatientName control.
@@ -49,7 +46,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_PatientName As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Surgery control.
@@ -58,7 +54,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_Surgery As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_Doctor control.
@@ -67,7 +62,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_Doctor As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_NS control.
@@ -76,7 +70,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_NS As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_SurgDate control.
@@ -85,7 +78,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_SurgDate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_IPNo control.
@@ -94,7 +86,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_IPNo As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''divLbl_BookDate control.
@@ -103,7 +94,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divLbl_BookDate As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''txt_fileupload control.
@@ -112,7 +102,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_fileupload As Global.System.Web.UI.WebControls.FileUpload
 
     '''<summary>
     '''btn_upload control.
@@ -121,7 +110,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents btn_upload As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''ImgClaim control.
@@ -130,7 +118,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents ImgClaim As Global.System.Web.UI.HtmlControls.HtmlImage
 
     '''<summary>
     '''lbltypeNames control.
@@ -139,7 +126,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents lbltypeNames As Global.System.Web.UI.WebControls.Label
 
     '''<summary>
     '''txt_attachement control.
@@ -148,7 +134,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_attachement As Global.System.Web.UI.WebControls.FileUpload
 
     '''<summary>
     '''btn_uploadattachement control.
@@ -157,7 +142,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents btn_uploadattachement As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''ImageFile control.
@@ -166,7 +150,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents ImageFile As Global.System.Web.UI.HtmlControls.HtmlImage
 
     '''<summary>
     '''lblFileNames2 control.
@@ -175,7 +158,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents lblFileNames2 As Global.System.Web.UI.WebControls.Label
 
     '''<summary>
     '''op_Status control.
@@ -184,7 +166,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents op_Status As Global.System.Web.UI.HtmlControls.HtmlSelect
 
     '''<summary>
     '''qryAskTo control.
@@ -193,7 +174,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents qryAskTo As Global.System.Web.UI.HtmlControls.HtmlSelect
 
     '''<summary>
     '''txt_queryreplied control.
@@ -202,7 +182,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_queryreplied As Global.System.Web.UI.HtmlControls.HtmlTextArea
 
     '''<summary>
     '''txt_queryasked control.
@@ -211,7 +190,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txt_queryasked As Global.System.Web.UI.HtmlControls.HtmlTextArea
 
     '''<summary>
     '''Label1 control.
@@ -220,7 +198,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents Label1 As Global.System.Web.UI.WebControls.Label
 
     '''<summary>
     '''txtRemarks control.
@@ -229,7 +206,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtRemarks As Global.System.Web.UI.HtmlControls.HtmlTextArea
 
     '''<summary>
     '''divDetails control.
@@ -238,7 +214,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents divDetails As Global.System.Web.UI.HtmlControls.HtmlGenericControl
 
     '''<summary>
     '''hdnremoveButn control.
@@ -247,7 +222,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnremoveButn As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''_a_claim control.
@@ -256,7 +230,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents _a_claim As Global.System.Web.UI.HtmlControls.HtmlAnchor
 
     '''<summary>
     '''_a_file control.
@@ -265,7 +238,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents _a_file As Global.System.Web.UI.HtmlControls.HtmlAnchor
 
     '''<summary>
     '''txtChangeEvent control.
@@ -274,7 +246,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents txtChangeEvent As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''btSave control.
@@ -283,7 +254,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents btSave As Global.System.Web.UI.WebControls.Button
 
     '''<summary>
     '''hdnPreReqStatus control.
@@ -292,7 +262,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnPreReqStatus As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnDoCode control.
@@ -301,7 +270,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnDoCode As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnPtNo control.
@@ -310,7 +278,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnPtNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnIPNo control.
@@ -319,7 +286,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnIPNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnTbSlNo control.
@@ -328,7 +294,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnTbSlNo As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnPath control.
@@ -337,7 +302,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnPath As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnpatyp control.
@@ -346,7 +310,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnpatyp As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnSlno control.
@@ -355,7 +318,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnSlno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnQueryAttachFile control.
@@ -364,7 +326,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnQueryAttachFile As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnClaimFile control.
@@ -373,7 +334,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnClaimFile As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnCheckFileUploaded1 control.
@@ -382,7 +342,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnCheckFileUploaded1 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnCheckFileUploaded2 control.
@@ -391,7 +350,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnCheckFileUploaded2 As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hidFolderName control.
@@ -400,7 +358,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hidFolderName As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hidphyslno control.
@@ -409,7 +366,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hidphyslno As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''hdnFIleTypes control.
@@ -418,7 +374,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents hdnFIleTypes As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''lblClaim control.
@@ -427,7 +382,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents lblClaim As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''lblFile control.
@@ -436,7 +390,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents lblFile As Global.System.Web.UI.HtmlControls.HtmlInputHidden
 
     '''<summary>
     '''UpdatePanel1 control.
@@ -445,7 +398,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents UpdatePanel1 As Global.System.Web.UI.UpdatePanel
 
     '''<summary>
     '''DischargeRequest control.
@@ -454,7 +406,6 @@ Public Class insurance_surgerydetailsviewtosend_aspx
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents DischargeRequest As Global.System.Web.UI.HtmlControls.HtmlForm
 
     Private Shared __initialized As Boolean
     Private Shared __stringResource As Object

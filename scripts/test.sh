@@ -1,0 +1,9 @@
+#!/usr/bin/env bash
+# Installs, builds, starts the site with its stand-ins, runs the tests against it, and stops what it started.
+set -e
+. "$(dirname "$0")/stack.sh"
+install_packages
+build
+trap stop_stack EXIT
+start_stack
+dotnet test "$ROOT/tests/App.Tests.vbproj" -nologo

@@ -1,0 +1,21 @@
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>Serving the page: what a signed-in user sees of a request, and the sign-in a visitor is sent to.</summary>
+Public Class PageTests
+    <Fact>
+    Public Sub SignedInUserSeesTheRequestDetails()
+        Dim html = Browser.SignedIn(2, "P2", "S").Html
+        For Each shown In {">P2<", "Mrs.BEENA THOMAS", "Knee Replacement", "Dr. Sheela Varghese", "Surgical Ward B",
+                           "21/12/2026", "11/12/2026", "IP1002", "pdf, jpg, png", "No Data Found."}
+            Assert.Contains(shown, html)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub VisitorIsSentToTheSignInPage()
+        Dim client As New HttpClient(New HttpClientHandler With {.AllowAutoRedirect = False})
+        Dim response = client.GetAsync(Browser.PageUrl(1, "P1", "S", "P")).Result
+        Assert.Equal(Net.HttpStatusCode.Redirect, response.StatusCode)
+        Assert.StartsWith("/Login.aspx?ReturnUrl=%2fInsurance%2fSurgeryDetailsViewToSend.aspx", response.Headers.Location.OriginalString)
+    End Sub
+End Class
