@@ -24,7 +24,7 @@ build() {
 
 start_stack() {
     stop_stack 2> /dev/null
-    rm -rf "$RUN" && mkdir -p "$RUN/pg" "$RUN/mail" "$RUN/nginx"
+    rm -rf "$RUN" && mkdir -p "$RUN/pg" "$RUN/nginx"
     chown postgres "$RUN/pg"
     runuser -u postgres -- "$PG_BIN/initdb" -D "$RUN/pg/data" -A trust -U postgres --no-sync > "$RUN/pg/initdb.log" || return 1
     runuser -u postgres -- "$PG_BIN/pg_ctl" -D "$RUN/pg/data" -l "$RUN/pg/server.log" -w \

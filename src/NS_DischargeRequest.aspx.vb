@@ -487,7 +487,7 @@ Partial Public Class NS_DischargeRequest
                         patientfolder = patientfolder & "/"
                     End If
                 End If
-                Dim PatFoldername As String = patientfolder & hdnIPNo.Value & "/" & hidFolderName.Value.Trim()
+                Dim PatFoldername As String = patientfolder & divLbl_pId.InnerText & "/" & hidFolderName.Value.Trim()
                 Dim pos As Integer = dt.Rows(0)("sfilepath").ToString().LastIndexOf("/") + 1
                 Dim LengthFilename As Integer = dt.Rows(0)("sfilepath").ToString().Length - (dt.Rows(0)("sfilepath").ToString().LastIndexOf("/") + 1)
                 Dim claimfilename As String = dt.Rows(0)("sfilepath").ToString()

@@ -29,16 +29,14 @@ Public Class Browser
     End Function
 
     Public Function Fetch(ByVal request As HttpRequestMessage) As String
-        Dim response = client.SendAsync(request).Result
-        Return response.Content.ReadAsStringAsync().Result
+        Return client.SendAsync(request).Result.Content.ReadAsStringAsync().Result
     End Function
 
-    ''' <summary>The value a field of the shown form posts: an input's value, a select's chosen option, a textarea's text.</summary>
-    Public Function Fields() As Dictionary(Of String, String)
+    ''' <summary>What the shown form posts: each hidden input's value, each select's chosen option, each textarea's text.</summary>
+    Private Function Fields() As Dictionary(Of String, String)
         Dim values As New Dictionary(Of String, String)
-        For Each input As Match In Regex.Matches(Html, "<input[^>]*>")
-            Dim type = Attribute(input.Value, "type")
-            If type = "hidden" OrElse type = "text" Then values(Attribute(input.Value, "name")) = Attribute(input.Value, "value")
+        For Each input As Match In Regex.Matches(Html, "<input[^>]*type=""hidden""[^>]*>")
+            values(Attribute(input.Value, "name")) = Attribute(input.Value, "value")
         Next
         For Each sel As Match In Regex.Matches(Html, "<select name=""([^""]+)""[^>]*>(.*?)</select>", RegexOptions.Singleline)
             Dim chosen = Regex.Match(sel.Groups(2).Value, "<option selected=""selected"" value=""([^""]*)""")
@@ -55,24 +53,30 @@ Public Class Browser
         Return HttpUtility.HtmlDecode(Regex.Match(tag, "\s" & name & "=""([^""]*)""").Groups(1).Value)
     End Function
 
-    ''' <summary>Posts the form back as a browser does when the button is clicked, with the fields and the file given.</summary>
-    Public Function Click(ByVal button As String, Optional ByVal changes As Dictionary(Of String, String) = Nothing,
-                          Optional ByVal fileField As String = Nothing, Optional ByVal fileName As String = Nothing,
-                          Optional ByVal fileContent As String = Nothing) As String
+    ''' <summary>Posts the form back as a browser does when the button is clicked, with the fields changed as given (name, value, ...).</summary>
+    Public Function Click(ByVal button As String, ByVal ParamArray changes() As String) As String
+        Return Post(button, changes, Nothing)
+    End Function
+
+    ''' <summary>Chooses a file in the file field and clicks the upload button.</summary>
+    Public Function Upload(ByVal button As String, ByVal fileField As String, ByVal fileName As String, ByVal fileContent As String) As String
+        Dim file As New StringContent(fileContent)
+        file.Headers.ContentType = New Headers.MediaTypeHeaderValue("application/octet-stream")
+        Return Post(button, {}, file, fileField, fileName)
+    End Function
+
+    Private Function Post(ByVal button As String, ByVal changes() As String, ByVal file As HttpContent,
+                          Optional ByVal fileField As String = Nothing, Optional ByVal fileName As String = Nothing) As String
         Dim values = Fields()
-        If changes IsNot Nothing Then
-            For Each change In changes
-                values(change.Key) = change.Value
-            Next
-        End If
+        For i = 0 To changes.Length - 1 Step 2
+            values(changes(i)) = changes(i + 1)
+        Next
         values(button) = Attribute(Regex.Match(Html, "<input[^>]*name=""" & button & """[^>]*>").Value, "value")
         Dim form As New MultipartFormDataContent
         For Each field In values
             form.Add(New StringContent(field.Value), field.Key)
         Next
-        If fileField IsNot Nothing Then
-            form.Add(New StringContent(fileContent), fileField, fileName)
-        End If
+        If file IsNot Nothing Then form.Add(file, fileField, fileName)
         Html = Fetch(New HttpRequestMessage(HttpMethod.Post, currentUrl) With {.Content = form})
         Return Html
     End Function

@@ -1,0 +1,45 @@
+Imports System.IO
+
+''' <summary>Uploading the claim form and other attachments to the FTP document server, and removing a file through the page method.</summary>
+Public Class FileTests
+    <Fact>
+    Public Sub ClaimFormIsUploadedAndLinked()
+        Dim page = Browser.SignedIn(2, "P2", "S")
+        page.Upload("btn_upload", "txt_fileupload", "form2.pdf", "%PDF form of P2")
+        Assert.Equal("%PDF form of P2", File.ReadAllText(Path.Combine(Store.FtpRoot, "PatientDocs/P2/ClaimForm/form2.pdf")))
+        Assert.Contains("href=""http://127.0.0.1:8080/PatientFiles/PatientDocs/P2/ClaimForm/form2.pdf""", page.Html)
+    End Sub
+
+    <Fact>
+    Public Sub UploadWithoutFileOrOfAnotherTypeIsRefused()
+        Dim page = Browser.SignedIn(2, "P2", "S")
+        Assert.Contains("ShowError('Warning','Uploaded file type is not allowed')", page.Upload("btn_upload", "txt_fileupload", "tool.exe", "MZ"))
+        Assert.False(File.Exists(Path.Combine(Store.FtpRoot, "PatientDocs/P2/ClaimForm/tool.exe")))
+        Assert.Contains("ShowError('Warning','Choose a file to upload')", page.Click("btn_upload"))
+    End Sub
+
+    <Fact>
+    Public Sub OtherAttachmentIsUploadedAndShownWithTheNextQuery()
+        Dim page = Browser.SignedIn(1, "P4", "R")
+        page.Upload("btn_uploadattachement", "txt_attachement", "scan.png", "PNG scan of P4")
+        Assert.Equal("PNG scan of P4", File.ReadAllText(Path.Combine(Store.FtpRoot, "PatientDocs/P4/SurgeryRequest/scan.png")))
+        page.Click("btSave", "op_Status", "I", "txt_queryasked", "See the attached scan")
+        Assert.Contains("href='http://127.0.0.1:8080/PatientFiles/PatientDocs/P4/SurgeryRequest/scan.png'", page.Open(Browser.PageUrl(1, "P4", "R", "I")))
+    End Sub
+
+    <Fact>
+    Public Sub SavedClaimFormIsRemoved()
+        Store.Scalar("UPDATE surgery_request SET sfilepath = 'saved.pdf' WHERE req_table = 'S' AND slno = 3")
+        Dim answer = Browser.SignedIn(3, "P3", "S").RemoveFile("{""ptno"":""P3"",""type"":""S"",""divId"":""C"",""slno"":""3"",""flag"":""3"",""ipno"":""IP1003""}")
+        Assert.Equal("C", answer)
+        Assert.Null(Store.Scalar("SELECT sfilepath FROM surgery_request WHERE req_table = 'S' AND slno = 3"))
+    End Sub
+
+    <Fact>
+    Public Sub JustUploadedClaimFormIsOnlyHidden()
+        Store.Scalar("UPDATE surgery_request SET sfilepath = 'kept.pdf' WHERE req_table = 'S' AND slno = 3")
+        Dim answer = Browser.SignedIn(3, "P3", "S").RemoveFile("{""ptno"":""P3"",""type"":""S"",""divId"":""C"",""slno"":""3"",""flag"":""1"",""ipno"":""IP1003""}")
+        Assert.Equal("rmvStatC", answer)
+        Assert.Equal("kept.pdf", Store.Scalar("SELECT sfilepath FROM surgery_request WHERE req_table = 'S' AND slno = 3"))
+    End Sub
+End Class
