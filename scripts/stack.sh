@@ -23,7 +23,7 @@ build() {
 }
 
 start_stack() {
-    stop_stack 2> /dev/null
+    stop_stack
     rm -rf "$RUN" && mkdir -p "$RUN/pg" "$RUN/nginx"
     chown postgres "$RUN/pg"
     runuser -u postgres -- "$PG_BIN/initdb" -D "$RUN/pg/data" -A trust -U postgres --no-sync > "$RUN/pg/initdb.log" || return 1
@@ -56,8 +56,11 @@ start_stack() {
 }
 
 stop_stack() {
-    [ -f "$RUN/pids" ] && kill $(cat "$RUN/pids") 2> /dev/null
-    rm -f "$RUN/pids"
-    [ -d "$RUN/pg/data" ] && runuser -u postgres -- "$PG_BIN/pg_ctl" -D "$RUN/pg/data" -m fast stop > /dev/null
-    return 0
+    if [ -f "$RUN/pids" ]; then
+        kill $(cat "$RUN/pids") 2> /dev/null || true
+        rm -f "$RUN/pids"
+    fi
+    if [ -f "$RUN/pg/data/postmaster.pid" ]; then
+        runuser -u postgres -- "$PG_BIN/pg_ctl" -D "$RUN/pg/data" -m fast stop > /dev/null || true
+    fi
 }
