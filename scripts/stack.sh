@@ -55,6 +55,14 @@ start_stack() {
     return 1
 }
 
+# Installs, builds and starts it all; what it started stops when the calling script exits.
+start_all() {
+    install_packages
+    build
+    trap stop_stack EXIT
+    start_stack
+}
+
 stop_stack() {
     if [ -f "$RUN/pids" ]; then
         kill $(cat "$RUN/pids") 2> /dev/null || true

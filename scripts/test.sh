@@ -2,8 +2,5 @@
 # Installs, builds, starts the site with its stand-ins, runs the tests against it, and stops what it started.
 set -e
 . "$(dirname "$0")/stack.sh"
-install_packages
-build
-trap stop_stack EXIT
-start_stack
+start_all
 dotnet test "$ROOT/tests/App.Tests.vbproj" -nologo

@@ -27,19 +27,21 @@ Public Class FileTests
         Assert.Contains("href='http://127.0.0.1:8080/PatientFiles/PatientDocs/P4/SurgeryRequest/scan.png'", page.Open(Browser.PageUrl(1, "P4", "R", "I")))
     End Sub
 
+    ''' <summary>Saves the claim form of request S 3 as savedFile, removes it with the flag given and returns the page method's answer.</summary>
+    Private Shared Function RemoveClaimForm(ByVal savedFile As String, ByVal flag As String) As String
+        Store.Scalar("UPDATE surgery_request SET sfilepath = @p0 WHERE req_table = 'S' AND slno = 3", savedFile)
+        Return Browser.SignedIn(3, "P3", "S").RemoveFile("{""ptno"":""P3"",""type"":""S"",""divId"":""C"",""slno"":""3"",""flag"":""" & flag & """,""ipno"":""IP1003""}")
+    End Function
+
     <Fact>
     Public Sub SavedClaimFormIsRemoved()
-        Store.Scalar("UPDATE surgery_request SET sfilepath = 'saved.pdf' WHERE req_table = 'S' AND slno = 3")
-        Dim answer = Browser.SignedIn(3, "P3", "S").RemoveFile("{""ptno"":""P3"",""type"":""S"",""divId"":""C"",""slno"":""3"",""flag"":""3"",""ipno"":""IP1003""}")
-        Assert.Equal("C", answer)
+        Assert.Equal("C", RemoveClaimForm("saved.pdf", "3"))
         Assert.Null(Store.Scalar("SELECT sfilepath FROM surgery_request WHERE req_table = 'S' AND slno = 3"))
     End Sub
 
     <Fact>
     Public Sub JustUploadedClaimFormIsOnlyHidden()
-        Store.Scalar("UPDATE surgery_request SET sfilepath = 'kept.pdf' WHERE req_table = 'S' AND slno = 3")
-        Dim answer = Browser.SignedIn(3, "P3", "S").RemoveFile("{""ptno"":""P3"",""type"":""S"",""divId"":""C"",""slno"":""3"",""flag"":""1"",""ipno"":""IP1003""}")
-        Assert.Equal("rmvStatC", answer)
+        Assert.Equal("rmvStatC", RemoveClaimForm("kept.pdf", "1"))
         Assert.Equal("kept.pdf", Store.Scalar("SELECT sfilepath FROM surgery_request WHERE req_table = 'S' AND slno = 3"))
     End Sub
 End Class
