@@ -9,6 +9,8 @@ Public Class PageTests
                            "21/12/2026", "11/12/2026", "IP1002", "pdf, jpg, png", "No Data Found."}
             Assert.Contains(shown, html)
         Next
+        ' Request type R reads the request of kind T, which shares its SlNo with one of kind S.
+        Assert.Contains(">Ms.DIVYA MENON<", Browser.SignedIn(1, "P4", "R").Html)
     End Sub
 
     <Fact>
