@@ -3,7 +3,7 @@
 set -e
 . "$(dirname "$0")/stack.sh"
 start_all
-echo "Sign in (any user code, e.g. U1) and open a seeded request:"
+echo "Sign in with a user code from the seed (U1) and open a seeded request:"
 echo "  $SITE_URL/Login.aspx?ReturnUrl=%2fInsurance%2fSurgeryDetailsViewToSend.aspx%3fSlNo%3d1%26Pt_No%3dP1%26SurReqType%3dS%26Status%3dP"
 echo "Mail lands in $MAIL_DIR, uploads in $FTP_ROOT. Ctrl-C stops the site."
 wait
