@@ -18,8 +18,9 @@ install_packages() {
     fi
 }
 
+# The stand-ins' project references src/App.vbproj, so this builds the page too.
 build() {
-    dotnet build "$ROOT/src/App.vbproj" -nologo -v q && dotnet build "$ROOT/stubs/Stubs.vbproj" -nologo -v q
+    dotnet build "$ROOT/stubs/Stubs.vbproj" -nologo -v q
 }
 
 start_stack() {
