@@ -11,6 +11,9 @@ Public Class PageTests
         Next
         ' Request type R reads the request of kind T, which shares its SlNo with one of kind S.
         Assert.Contains(">Ms.DIVYA MENON<", Browser.SignedIn(1, "P4", "R").Html)
+        ' The page's script carries the request values that it is opened with.
+        Assert.Contains("'&DoCode=' + 'D2' + '&AdmitDate=' + '11/12/2026'",
+                        Browser.SignedIn(2, "P2", "S").Open(Browser.PageUrl(2, "P2", "S", "P") & "&DoCode=D2&AdmitDate=11/12/2026"))
     End Sub
 
     <Fact>

@@ -1150,7 +1150,7 @@ Public Class insurance_surgerydetailsviewtosend_aspx
         __w.Write("' + '&DoCode=' + '")
         __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
         __w.Write("' + '&AdmitDate=' + '")
-        __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
+        __w.Write(Global.System.Web.HttpUtility.JavaScriptStringEncode(Request("AdmitDate")))
         Me.WriteUTF8ResourceString(__w, 13080, 20049, True)
         parameterContainer.Controls(0).RenderControl(__w)
         __w.Write(vbCrLf & "</body>" & vbCrLf & "</html>" & vbCrLf)
