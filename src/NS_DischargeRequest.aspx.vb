@@ -878,7 +878,7 @@ Partial Public Class NS_DischargeRequest
             End If
         End If
 
-        folderstr = patientfolder & Request.QueryString("Pt_No").ToString & "/" & hidFolderName.Value.Trim()
+        folderstr = patientfolder & Uri.EscapeDataString(Request.QueryString("Pt_No").ToString) & "/" & hidFolderName.Value.Trim()
         Try
 
             Dim dt = bllphyfile.GetQueryData(Request.QueryString("Slno").ToString(), IIf(Request("SurReqType") = "R", "T", "S"), "")
@@ -909,10 +909,10 @@ Partial Public Class NS_DischargeRequest
                         tb = tb & "<div><i><strong>" & "&nbsp;&nbsp;" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Asked ></strong></i> "
 
                         tb = tb & "<i><strong>" & IIf(IsDBNull(dt.Rows(i)("QDATETIME")), "", Format(dt.Rows(i)("QDATETIME"), "dd/MM/yyyy hh:mm:ss tt")) & "</strong></i></div>"
-                        tb = tb & "<div class='Query' title='" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Asked :&nbsp;" & IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY")) & "' >"
-                        tb = tb & IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY"))
+                        tb = tb & "<div class='Query' title='" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Asked :&nbsp;" & Server.HtmlEncode(IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY"))) & "' >"
+                        tb = tb & Server.HtmlEncode(IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY")))
                         If Not IsDBNull(dt.Rows(i)("FILEPATH")) Then
-                            tb = tb & "<a target='_blank' href='" & imagepaths & "/" & folderstr & "/" & dt.Rows(i)("FILEPATH") & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
+                            tb = tb & "<a target='_blank' href='" & imagepaths & "/" & folderstr & "/" & Uri.EscapeDataString(dt.Rows(i)("FILEPATH")) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
                         End If
                         tb = tb & "</div>"
                         tb = tb & "</td>"
@@ -932,10 +932,10 @@ Partial Public Class NS_DischargeRequest
                             tb = tb & "<img class='RUserType' title='External Query' style='width: 15px;' src='../img/Priority03.png' tooltip='External Query'>"
                         End If
                         tb = tb & " <i><strong>" & IIf(IsDBNull(dt.Rows(i)("QDATETIME")), "", Format(dt.Rows(i)("QDATETIME"), "dd/MM/yyyy hh:mm:ss tt")) & "</strong></i></div>"
-                        tb = tb & "<div class='RQuery' title='" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Replied :&nbsp;" & IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY")) & "' >"
-                        tb = tb & IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY"))
+                        tb = tb & "<div class='RQuery' title='" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Replied :&nbsp;" & Server.HtmlEncode(IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY"))) & "' >"
+                        tb = tb & Server.HtmlEncode(IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY")))
                         If Not IsDBNull(dt.Rows(i)("FILEPATH")) Then
-                            tb = tb & "<a  target='_blank' href='" & imagepaths & "/" & folderstr & "/" & dt.Rows(i)("FILEPATH") & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
+                            tb = tb & "<a  target='_blank' href='" & imagepaths & "/" & folderstr & "/" & Uri.EscapeDataString(dt.Rows(i)("FILEPATH")) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
                         End If
                         tb = tb & "</div>"
                         tb = tb & "</td>"
@@ -950,10 +950,10 @@ Partial Public Class NS_DischargeRequest
                         tb = tb & "<div><i><strong>" & "&nbsp;&nbsp;" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Asked >" & "</strong></i><br>"
 
                         tb = tb & "<i><strong>" & IIf(IsDBNull(dt.Rows(i)("QDATETIME")), "", Format(dt.Rows(i)("QDATETIME"), "dd/MM/yyyy hh:mm:ss tt")) & "</strong></i></div>"
-                        tb = tb & "<div class='Query' title='" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Asked :&nbsp;" & IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY")) & "' >"
-                        tb = tb & IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY"))
+                        tb = tb & "<div class='Query' title='" & IIf(IsDBNull(dt.Rows(i)("USC_NAME")), "", dt.Rows(i)("USC_NAME")) & "&nbsp;Asked :&nbsp;" & Server.HtmlEncode(IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY"))) & "' >"
+                        tb = tb & Server.HtmlEncode(IIf(IsDBNull(dt.Rows(i)("QUERY")), "", dt.Rows(i)("QUERY")))
                         If Not IsDBNull(dt.Rows(i)("FILEPATH")) Then
-                            tb = tb & "<a target='_blank' href='" & imagepaths & "/" & folderstr & "/" & dt.Rows(i)("FILEPATH") & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
+                            tb = tb & "<a target='_blank' href='" & imagepaths & "/" & folderstr & "/" & Uri.EscapeDataString(dt.Rows(i)("FILEPATH")) & "'><img title='FileAttached' src='../img/Attach.png' style='width:16px;' >"
                         End If
                         tb = tb & "</div>"
                         tb = tb & "</td>"

@@ -21,10 +21,10 @@ Public Class FileTests
     <Fact>
     Public Sub OtherAttachmentIsUploadedAndShownWithTheNextQuery()
         Dim page = Browser.SignedIn(1, "P4", "R")
-        page.Upload("btn_uploadattachement", "txt_attachement", "scan.png", "PNG scan of P4")
-        Assert.Equal("PNG scan of P4", File.ReadAllText(Path.Combine(Store.FtpRoot, "PatientDocs/P4/SurgeryRequest/scan.png")))
+        page.Upload("btn_uploadattachement", "txt_attachement", "patient's scan.png", "PNG scan of P4")
+        Assert.Equal("PNG scan of P4", File.ReadAllText(Path.Combine(Store.FtpRoot, "PatientDocs/P4/SurgeryRequest/patient'sscan.png")))
         page.Click("btSave", "op_Status", "I", "txt_queryasked", "See the attached scan")
-        Assert.Contains("href='http://127.0.0.1:8080/PatientFiles/PatientDocs/P4/SurgeryRequest/scan.png'", page.Open(Browser.PageUrl(1, "P4", "R", "I")))
+        Assert.Contains("href='http://127.0.0.1:8080/PatientFiles/PatientDocs/P4/SurgeryRequest/patient%27sscan.png'", page.Open(Browser.PageUrl(1, "P4", "R", "I")))
     End Sub
 
     ''' <summary>Saves the claim form of request S 3 as savedFile, removes it with the flag given and returns the page method's answer.</summary>

@@ -7,11 +7,12 @@ Public Class QueryTests
     <Fact>
     Public Sub AskedQueryIsLoggedAndShown()
         Dim page = Browser.SignedIn(1, "P4", "R")
-        page.Click("btSave", "op_Status", "I", "txt_queryasked", "Is the implant covered?", "qryAskTo", "D")
+        page.Click("btSave", "op_Status", "I", "txt_queryasked", "Is the 'knee' implant covered for < 2 lakh?", "qryAskTo", "D")
         Assert.Contains("ShowSuccess();", page.Html)
-        Assert.Equal("U1", Store.Scalar("SELECT user_code FROM query_log WHERE type = 'ASK' AND ask_to = 'D' AND query = 'Is the implant covered?'"))
-        Assert.Contains("Desk User&nbsp;Asked", page.Open(Browser.PageUrl(1, "P4", "R", "I")))
-        Assert.Contains(">Is the implant covered?", page.Html)
+        Assert.Equal("U1", Store.Scalar("SELECT user_code FROM query_log WHERE type = 'ASK' AND ask_to = 'D' AND query = @p0", "Is the 'knee' implant covered for < 2 lakh?"))
+        ' The log shows the text as written, in the box's tooltip and in the box.
+        Dim shown = "Is the &#39;knee&#39; implant covered for &lt; 2 lakh?"
+        Assert.Contains("Desk User&nbsp;Asked :&nbsp;" & shown & "' >" & shown, page.Open(Browser.PageUrl(1, "P4", "R", "I")))
     End Sub
 
     <Fact>
