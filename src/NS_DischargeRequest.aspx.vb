@@ -787,6 +787,7 @@ Partial Public Class NS_DischargeRequest
                     requestStream.Write(filedata, 0, filedata.Length)
                     requestStream.Close()
                     Dim freeresponse As System.Net.FtpWebResponse = CType(ftpRequest.GetResponse(), System.Net.FtpWebResponse)
+                    freeresponse.Close()
                     If IsDBNull(dtweblink.Rows(0)(0)) Then
                         Throw New Exception("Feild HOC_WEB_IMAGEPATH in hospital table is empty")
                     End If
