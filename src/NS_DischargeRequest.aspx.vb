@@ -159,7 +159,7 @@ Partial Public Class NS_DischargeRequest
                     Message.IsBodyHtml = True
                     Messageins.IsBodyHtml = True
 
-                    s = Replace(s, "[Head]", Message.Subject)
+                    s = Replace(s, "[Head]", " Surgery Requested Details ")
                     s = Replace(s, "[INSURANCE]", item.HospitalName)
                     s = Replace(s, "[INSURANCEADDRESS]", item.HospitalAddress1 & ", " & item.HospitalAddress2 & item.HospitalAddress3 & ", " & item.HospitalAddress4)
                     s = Replace(s, "[Date]", DateTime.Today.Date.ToString("dd/MMM/yyyy"))
@@ -189,6 +189,8 @@ Partial Public Class NS_DischargeRequest
                                     If addrestable.Rows(i)("EMAILREQ").ToString = "N" Then
                                         Message.Dispose()
                                     Else
+                                        Message = New MailMessage
+                                        Message.IsBodyHtml = True
                                         Message.Subject = " Surgery Requested Details "
                                         Message.Body = s
                                         Message.From = New MailAddress(item.flashmail)
@@ -237,6 +239,8 @@ Partial Public Class NS_DischargeRequest
                                             End If
                                             smtpMail.Port = item.smtpport
                                             smtpMail.Send(Message)
+                                            Message.Dispose()
+                                            smtpMail.Dispose()
                                         Else
                                             Message.Dispose()
                                         End If
@@ -249,7 +253,7 @@ Partial Public Class NS_DischargeRequest
                             Next
                         End If
                     Else
-                        If insurancename.Trim() <> "" Then
+                        If Trim(insurancename) <> "" Then
 
                             addrestable = objInsurance.GetInsurance(insurancename.Trim())
 
@@ -273,6 +277,8 @@ Partial Public Class NS_DischargeRequest
                                         If addrestable.Rows(i)("EMAILREQ").ToString = "N" Then
                                             Message.Dispose()
                                         Else
+                                            Message = New MailMessage
+                                            Message.IsBodyHtml = True
                                             Message.Subject = " Surgery Requested Details  "
                                             Message.Body = s
                                             Message.From = New MailAddress(item.flashmail)
@@ -321,6 +327,8 @@ Partial Public Class NS_DischargeRequest
                                                 End If
                                                 smtpMail.Port = item.smtpport
                                                 smtpMail.Send(Message)
+                                                Message.Dispose()
+                                                smtpMail.Dispose()
                                             Else
                                                 Message.Dispose()
                                             End If
@@ -377,6 +385,7 @@ Partial Public Class NS_DischargeRequest
 
         Catch ex As Exception
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            RunScript("ShowError('Error','" & HttpUtility.JavaScriptStringEncode(ex.Message) & "');LoadQuery();", False)
         End Try
     End Sub
     <WebMethod()>

@@ -41,6 +41,14 @@ Public Class SendTests
         Assert.Contains("ShowSuccess();", page.Html)
         Assert.Equal("S", Request("status", "S", 3))
         Assert.Empty(Store.MailsTo("noreply@quiet.test"))
+
+        ' A request with neither an insurer nor a TPA is marked sent too, with no one to mail.
+        Store.Scalar("INSERT INTO surgery_request (req_table, slno, pt_no, ip_no, do_code, nsc_code, src_code, tbd_date, bkd_date) " &
+                     "VALUES ('S', 4, 'P3', 'IP1005', 'D1', 'NS1', 'SR3', '2026-12-24', '2026-12-14') ON CONFLICT DO NOTHING")
+        Dim uninsured = Browser.SignedIn(4, "P3", "S")
+        uninsured.Click("btSave", "op_Status", "S")
+        Assert.Contains("ShowSuccess();", uninsured.Html)
+        Assert.Equal("S", Request("status", "S", 4))
     End Sub
 
     <Fact>
