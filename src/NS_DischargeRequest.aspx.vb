@@ -94,8 +94,8 @@ Partial Public Class NS_DischargeRequest
                     Dim html As String
                     Dim fileloc As String
                     fileloc = Server.MapPath("~/Insurance/html/InsuranceRequestSentMailPattern.htm")
-                    Dim sw As FileInfo = New FileInfo(fileloc)
-                    Dim sr As StreamReader = sw.OpenText
+                    Dim patternfile As FileInfo = New FileInfo(fileloc)
+                    Dim sr As StreamReader = patternfile.OpenText
                     Dim s As String = ""
                     Dim str As String = ""
                     s = Server.HtmlDecode(sr.ReadToEnd())
@@ -217,12 +217,12 @@ Partial Public Class NS_DischargeRequest
                                                         patientfolder = patientfolder & "/"
                                                     End If
                                                 End If
-                                                Dim hospitalLogopath As String
+                                                Dim sentFilePath As String
                                                 Dim sentFile = Me.ViewState("Pathforsent")
                                                 Dim sentUri As New Uri(sentFile)
-                                                hospitalLogopath = sentUri.LocalPath
+                                                sentFilePath = sentUri.LocalPath
 
-                                                Dim attchedfile As Net.Mail.Attachment = New Net.Mail.Attachment(hospitalLogopath)
+                                                Dim attchedfile As Net.Mail.Attachment = New Net.Mail.Attachment(sentFilePath)
                                                 Message.Attachments.Add(attchedfile)
                                             End If
 
@@ -305,12 +305,12 @@ Partial Public Class NS_DischargeRequest
                                                             patientfolder = patientfolder & "/"
                                                         End If
                                                     End If
-                                                    Dim hospitalLogopath As String
+                                                    Dim sentFilePath As String
                                                     Dim sentFile = Me.ViewState("Pathforsent")
                                                     Dim sentUri As New Uri(sentFile)
-                                                    hospitalLogopath = sentUri.LocalPath
+                                                    sentFilePath = sentUri.LocalPath
 
-                                                    Dim attchedfile As Net.Mail.Attachment = New Net.Mail.Attachment(hospitalLogopath)
+                                                    Dim attchedfile As Net.Mail.Attachment = New Net.Mail.Attachment(sentFilePath)
                                                     Message.Attachments.Add(attchedfile)
                                                 End If
 
@@ -390,7 +390,7 @@ Partial Public Class NS_DischargeRequest
     End Sub
     <WebMethod()>
     Public Shared Function btnRemovAFileSatus(paramData As Dictionary(Of String, String)) As String
-        Dim secondtstinsresult As String
+        Dim removeResult As String
         Dim currentPtNo As String = paramData("ptno")
         Dim type As String = paramData("type")
         Dim divId As String = paramData("divId")
@@ -428,15 +428,15 @@ Partial Public Class NS_DischargeRequest
             If result = 0 Then
 
             Else
-                secondtstinsresult = False
-                Return secondtstinsresult
+                removeResult = False
+                Return removeResult
             End If
         Catch ex As Exception
             Dim objGenFun As New GenFunction
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
-        secondtstinsresult = divId.ToString()
-        Return secondtstinsresult
+        removeResult = divId.ToString()
+        Return removeResult
     End Function
 
 #End Region
@@ -795,8 +795,8 @@ Partial Public Class NS_DischargeRequest
                     requestStream = ftpRequest.GetRequestStream()
                     requestStream.Write(filedata, 0, filedata.Length)
                     requestStream.Close()
-                    Dim freeresponse As System.Net.FtpWebResponse = CType(ftpRequest.GetResponse(), System.Net.FtpWebResponse)
-                    freeresponse.Close()
+                    Dim ftpResponse As System.Net.FtpWebResponse = CType(ftpRequest.GetResponse(), System.Net.FtpWebResponse)
+                    ftpResponse.Close()
                     If IsDBNull(dtweblink.Rows(0)(0)) Then
                         Throw New Exception("Feild HOC_WEB_IMAGEPATH in hospital table is empty")
                     End If
@@ -848,8 +848,8 @@ Partial Public Class NS_DischargeRequest
             ftpRequest.Credentials = New System.Net.NetworkCredential(userName, pass)
             ftpRequest.Method = System.Net.WebRequestMethods.Ftp.MakeDirectory
             ftpRequest.KeepAlive = False
-            Dim freeresponse As System.Net.FtpWebResponse = CType(ftpRequest.GetResponse(), System.Net.FtpWebResponse)
-            freeresponse.Close()
+            Dim ftpResponse As System.Net.FtpWebResponse = CType(ftpRequest.GetResponse(), System.Net.FtpWebResponse)
+            ftpResponse.Close()
         Catch ex As System.Net.WebException
             Dim response As System.Net.FtpWebResponse = CType(ex.Response, System.Net.FtpWebResponse)
             If response.StatusCode = System.Net.FtpStatusCode.ActionNotTakenFileUnavailable Then
@@ -865,7 +865,6 @@ Partial Public Class NS_DischargeRequest
 
     Public Sub QueryLog(Optional Type As String = "")
         Dim objfunc As New GenFunction
-        Dim bllphyfile As New InsuranceBLL
         Dim folderstr As String
         Dim objInsurance As New InsuranceBLL
 
@@ -891,7 +890,7 @@ Partial Public Class NS_DischargeRequest
         folderstr = patientfolder & Uri.EscapeDataString(Request.QueryString("Pt_No").ToString) & "/" & hidFolderName.Value.Trim()
         Try
 
-            Dim dt = bllphyfile.GetQueryData(Request.QueryString("Slno").ToString(), IIf(Request("SurReqType") = "R", "T", "S"), "")
+            Dim dt = objInsurance.GetQueryData(Request.QueryString("Slno").ToString(), IIf(Request("SurReqType") = "R", "T", "S"), "")
             Dim tb As String
             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 Then
                 tb = "<table id='tblIssItem' class='mdl_rigt_cntnt_table CommonTable' style='width:100%;height:auto;colour:black; border:none;padding:7px;'>"
