@@ -30,7 +30,7 @@ Partial Public Class NS_DischargeRequest
             Dim rfilteypes As String()
             Dim lbltypes As String
             rfilteypes = filetypes.Split(",")
-            lbltypes = String.Join(", ", rfilteypes.ToArray())
+            lbltypes = String.Join(", ", rfilteypes)
             lbltypeNames.Text = lbltypes
             lblFileNames2.Text = lbltypes
             hdnFIleTypes.Value = "Upload " + lbltypeNames.Text + " Files"
@@ -228,9 +228,7 @@ Partial Public Class NS_DischargeRequest
 
                                             Dim smtpMail As SmtpClient = New SmtpClient(item.mailserverip)
                                             If item.mailidpwd <> "" Then
-                                                Dim Credentials As System.Net.NetworkCredential
-                                                Credentials = New System.Net.NetworkCredential(item.flashmail, item.mailidpwd)
-                                                smtpMail.Credentials = Credentials
+                                                smtpMail.Credentials = New System.Net.NetworkCredential(item.flashmail, item.mailidpwd)
                                             End If
                                             If item.sslenable.Trim() = 1 Then
                                                 smtpMail.EnableSsl = True
@@ -316,9 +314,7 @@ Partial Public Class NS_DischargeRequest
 
                                                 Dim smtpMail As SmtpClient = New SmtpClient(item.mailserverip)
                                                 If item.mailidpwd <> "" Then
-                                                    Dim Credentials As System.Net.NetworkCredential
-                                                    Credentials = New System.Net.NetworkCredential(item.flashmail, item.mailidpwd)
-                                                    smtpMail.Credentials = Credentials
+                                                    smtpMail.Credentials = New System.Net.NetworkCredential(item.flashmail, item.mailidpwd)
                                                 End If
                                                 If item.sslenable.Trim() = 1 Then
                                                     smtpMail.EnableSsl = True
@@ -599,9 +595,7 @@ Partial Public Class NS_DischargeRequest
 
                         Dim space As String = " "
                         If fileitem.Contains(space) Or fileitem.Contains("_") Then
-                            Dim replacespace As String
-                            replacespace = fileitem.Replace(" ", "")
-                            filename = replacespace
+                            filename = fileitem.Replace(" ", "")
                         End If
 
                         ViewState("filename") = filename
@@ -663,9 +657,7 @@ Partial Public Class NS_DischargeRequest
                         Dim fileitem As String = filename
                         Dim space As String = " "
                         If fileitem.Contains(space) Or fileitem.Contains("_") Then
-                            Dim replacespace As String
-                            replacespace = fileitem.Replace(" ", "")
-                            filename = replacespace
+                            filename = fileitem.Replace(" ", "")
                         End If
 
 
