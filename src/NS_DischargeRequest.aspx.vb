@@ -610,9 +610,9 @@ Partial Public Class NS_DischargeRequest
 
 
                         Dim getfiletype = From type In rfiltetyp Where type.Trim = filename.Substring(filename.LastIndexOf(".") + 1).Trim And Not type = "" Select type
-                        Dim result1 As String
-                        result1 = getfiletype.FirstOrDefault()
-                        If result1 = "" Then
+                        Dim matchedtype As String
+                        matchedtype = getfiletype.FirstOrDefault()
+                        If matchedtype = "" Then
                             RunScript("ShowError('Warning','Uploaded file type is not allowed');", False)
                             Exit Sub
                         End If
@@ -671,10 +671,10 @@ Partial Public Class NS_DischargeRequest
                         rfiltetyp = ftypes.Split(",")
 
 
-                        Dim getfiletype1 = From type In rfiltetyp Where type.Trim = filename.Substring(filename.LastIndexOf(".") + 1).Trim And Not type = "" Select type
-                        Dim result2 As String
-                        result2 = getfiletype1.FirstOrDefault()
-                        If result2 = "" Then
+                        Dim getfiletype = From type In rfiltetyp Where type.Trim = filename.Substring(filename.LastIndexOf(".") + 1).Trim And Not type = "" Select type
+                        Dim matchedtype As String
+                        matchedtype = getfiletype.FirstOrDefault()
+                        If matchedtype = "" Then
                             RunScript("ShowError('Warning','Uploaded file type is not allowed');", False)
                             Exit Sub
                         End If
